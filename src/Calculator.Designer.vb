@@ -57,6 +57,7 @@ Partial Class Calculator
     Private w As Double
     Private exy As Double
     Private opcurrent As Short
+    Private CurrentOperator As Short
     Private pluscount As Short
     Private minuscount As Short
     Private plus() As Double

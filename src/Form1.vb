@@ -880,7 +880,7 @@ Public Class Form1
         With formconvert
             Select Case mselect
                 Case "CONVERT"
-                    .lab_resultsln.Text = Str(calcresult(Val(.txtconvert.Text), Val(.lab_disuntconv.Text)))
+                    .lab_resultsln.Text = Str(calcresults(Val(.txtconvert.Text), Val(.lab_disuntconv.Text)))
 
             End Select
         End With
@@ -907,7 +907,7 @@ Public Class Form1
                     ' when multiplying.
                     lab_resultsln.Text = Format(calcresults_rev(Val(txtconvert.Text), Val(lab_disuntconv.Text)), formatdec)
                 Else
-                    lab_resultsln.Text = Format(calcresult(Val(txtconvert.Text), Val(lab_disuntconv.Text)), formatdec)
+                    lab_resultsln.Text = Format(calcresults(Val(txtconvert.Text), Val(lab_disuntconv.Text)), formatdec)
                 End If
 
             Case "&ADD\EDIT UNIT"

@@ -35,6 +35,9 @@ Module Module1
     Public str3 As String = "FDG"
     Public str4 As String = "345"
 	Public formatdec As String = "#.####"
+    Public sqlStr, strmenu_select, itemnum, strcdbboxsel, reg_key As String
+    Public intgroupnum As Integer
+    Public bolconvertfill As Boolean
     Private new_reg As Integer
 
     Private reg_okay As Boolean = False
