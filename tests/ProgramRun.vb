@@ -1,0 +1,85 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as its users do, through Module1.Main, on a fresh copy of the shipped
+''' database, and runs a test's steps once the main window is shown. Message boxes and folder
+''' dialogs that the steps open are answered here and their texts kept in Messages.
+''' </summary>
+Public Class ProgramRun
+    Public Shared ReadOnly Folder As String = Application.StartupPath
+    Public Shared ReadOnly LiveDatabase As String = Path.Combine(Folder, "database", "dbunits.mdb")
+    Public Shared ReadOnly Messages As New List(Of String)
+    Public Shared ReadOnly Answers As New Queue(Of DialogResult)
+
+    Public Shared Sub Run(ByVal steps As Action(Of Form1))
+        Directory.CreateDirectory(Path.GetDirectoryName(LiveDatabase))
+        File.Copy(Path.Combine(Folder, "shipped", "dbunits.mdb"), LiveDatabase, True)
+        Messages.Clear()
+        Answers.Clear()
+        Dim failure As Exception = Nothing
+        Dim thread As New Thread(
+            Sub()
+                Dim answerer As New System.Windows.Forms.Timer()
+                answerer.Interval = 50
+                AddHandler answerer.Tick, AddressOf AnswerDialogs
+                answerer.Start()
+                formatdec = "#.####"
+                definstance = New Form1()
+                Dim window As Form1 = definstance
+                AddHandler window.Shown,
+                    Sub()
+                        Try
+                            steps(window)
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                        window.Close()
+                    End Sub
+                Main()
+                answerer.Stop()
+            End Sub)
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.Start()
+        Assert.True(thread.Join(120000), "Main did not return")
+        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the button of each open message box that gives the next queued answer (OK when none
+    ''' is queued), and the OK button of an open folder dialog.
+    ''' </summary>
+    Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            Dim text As FieldInfo = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If text IsNot Nothing Then
+                Messages.Add(CStr(text.GetValue(open)))
+                Dim wanted As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+                open.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = wanted).PerformClick()
+            ElseIf open.GetType().Name = "DialogForm" Then
+                open.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+            End If
+        Next
+    End Sub
+
+    Public Shared Function Control(Of T As Control)(ByVal window As Form, ByVal name As String) As T
+        Return CType(window.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>
+    ''' Finds a menu item by the texts on the way to it, for instance "Functions", "&amp;Covert a unit".
+    ''' </summary>
+    Public Shared Function MenuItem(ByVal window As Form, ByVal ParamArray texts() As String) As ToolStripMenuItem
+        Dim items As ToolStripItemCollection = window.MainMenuStrip.Items
+        Dim item As ToolStripMenuItem = Nothing
+        For Each text As String In texts
+            item = items.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = text)
+            items = item.DropDownItems
+        Next
+        Return item
+    End Function
+End Class
