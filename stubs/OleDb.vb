@@ -46,7 +46,8 @@ Namespace Global.System.Data.OleDb
     End Class
 
     ''' <summary>
-    ''' '?' placeholders bind by position, in the order that the parameters are added.
+    ''' '?' placeholders bind by position, in the order that the parameters are added. Each one
+    ''' outside quotes is numbered (:p1, :p2, ...) for SQLite, which binds parameters by name.
     ''' </summary>
     Public Class OleDbCommand
         Implements IDbCommand
@@ -54,7 +55,19 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly owner As OleDbConnection
 
         Public Sub New(ByVal query As String, ByVal connection As OleDbConnection)
-            Sqlite.CommandText = query
+            Dim numbered As New Text.StringBuilder()
+            Dim quoted As Boolean = False
+            Dim position As Integer = 0
+            For Each character As Char In query
+                If character = "'"c Then quoted = Not quoted
+                If character = "?"c AndAlso Not quoted Then
+                    position += 1
+                    numbered.Append(OleDbParameterCollection.Placeholder(position))
+                Else
+                    numbered.Append(character)
+                End If
+            Next
+            Sqlite.CommandText = numbered.ToString()
             Sqlite.Connection = connection.Sqlite
             owner = connection
         End Sub
@@ -65,9 +78,9 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
-        Public ReadOnly Property Parameters As SqliteParameterCollection
+        Public ReadOnly Property Parameters As OleDbParameterCollection
             Get
-                Return Sqlite.Parameters
+                Return New OleDbParameterCollection(Sqlite.Parameters)
             End Get
         End Property
 
@@ -172,6 +185,25 @@ Namespace Global.System.Data.OleDb
         Private Sub Dispose() Implements IDisposable.Dispose
             Command.Dispose()
         End Sub
+    End Class
+
+    Public Class OleDbParameterCollection
+        Private ReadOnly Sqlite As SqliteParameterCollection
+
+        Friend Sub New(ByVal parameters As SqliteParameterCollection)
+            Sqlite = parameters
+        End Sub
+
+        Friend Shared Function Placeholder(ByVal position As Integer) As String
+            Return ":p" & position
+        End Function
+
+        ''' <summary>
+        ''' As in OLE DB the name is not used: the n-th parameter added fills the n-th '?'.
+        ''' </summary>
+        Public Function AddWithValue(ByVal name As String, ByVal value As Object) As SqliteParameter
+            Return Sqlite.AddWithValue(Placeholder(Sqlite.Count + 1), value)
+        End Function
     End Class
 
     Public Class OleDbDataReader

@@ -24,25 +24,26 @@ Public Class ProgramRun
         Dim failure As Exception = Nothing
         Dim thread As New Thread(
             Sub()
-                Dim answerer As New System.Windows.Forms.Timer()
-                answerer.Interval = 50
-                AddHandler answerer.Tick, AddressOf AnswerDialogs
-                answerer.Start()
                 formatdec = "#.####"
                 definstance = New Form1()
                 Dim window As Form1 = definstance
                 AddHandler window.Shown,
                     Sub()
+                        Dim answerer As New System.Windows.Forms.Timer()
+                        answerer.Interval = 50
+                        AddHandler answerer.Tick, AddressOf AnswerDialogs
+                        answerer.Start()
                         Try
                             steps(window)
                         Catch ex As Exception
                             failure = ex
                         End Try
+                        answerer.Stop()
                         window.Close()
                     End Sub
                 Main()
-                answerer.Stop()
             End Sub)
+        thread.IsBackground = True
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
         Assert.True(thread.Join(120000), "Main did not return")
@@ -50,8 +51,8 @@ Public Class ProgramRun
     End Sub
 
     ''' <summary>
-    ''' Clicks the button of each open message box that gives the next queued answer (OK when none
-    ''' is queued), and the OK button of an open folder dialog.
+    ''' Answers each open message box with the next queued answer (OK when none is queued), and
+    ''' clicks the OK button of an open folder dialog.
     ''' </summary>
     Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -59,10 +60,20 @@ Public Class ProgramRun
             If text IsNot Nothing Then
                 Messages.Add(CStr(text.GetValue(open)))
                 Dim wanted As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
-                open.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = wanted).PerformClick()
+                open.DialogResult = wanted
             ElseIf open.GetType().Name = "DialogForm" Then
                 open.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
             End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Presses each key of keys on control, as the keyboard delivers it to the control's KeyPress handlers.
+    ''' </summary>
+    Public Shared Sub Type(ByVal control As Control, ByVal keys As String)
+        Dim press As MethodInfo = GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each key As Char In keys
+            press.Invoke(control, {New KeyPressEventArgs(key)})
         Next
     End Sub
 
