@@ -15,12 +15,20 @@ Public Class ProgramRun
     Public Shared ReadOnly LiveDatabase As String = Path.Combine(Folder, "database", "dbunits.mdb")
     Public Shared ReadOnly Messages As New List(Of String)
     Public Shared ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>What to do in the decimal places dialog when it opens.</summary>
+    Public Shared Decimals As Action(Of Form)
 
-    Public Shared Sub Run(ByVal steps As Action(Of Form1))
+    ''' <summary>
+    ''' Runs steps in the shown main window, then closes it unless closeAfter is False, and waits for
+    ''' Main to return.
+    ''' </summary>
+    Public Shared Sub Run(ByVal steps As Action(Of Form1), Optional ByVal closeAfter As Boolean = True)
         Directory.CreateDirectory(Path.GetDirectoryName(LiveDatabase))
+        Directory.CreateDirectory(Path.Combine(Folder, "backup"))
         File.Copy(Path.Combine(Folder, "shipped", "dbunits.mdb"), LiveDatabase, True)
         Messages.Clear()
         Answers.Clear()
+        Decimals = Nothing
         Dim failure As Exception = Nothing
         Dim thread As New Thread(
             Sub()
@@ -39,7 +47,7 @@ Public Class ProgramRun
                             failure = ex
                         End Try
                         answerer.Stop()
-                        window.Close()
+                        If closeAfter Then window.Close()
                     End Sub
                 Main()
             End Sub)
@@ -51,8 +59,8 @@ Public Class ProgramRun
     End Sub
 
     ''' <summary>
-    ''' Answers each open message box with the next queued answer (OK when none is queued), and
-    ''' clicks the OK button of an open folder dialog.
+    ''' Answers each open message box with the next queued answer (OK when none is queued), does
+    ''' Decimals in the decimal places dialog, and clicks the OK button of an open folder dialog.
     ''' </summary>
     Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -61,6 +69,10 @@ Public Class ProgramRun
                 Messages.Add(CStr(text.GetValue(open)))
                 Dim wanted As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
                 open.DialogResult = wanted
+            ElseIf TypeOf open Is unitsset AndAlso Decimals IsNot Nothing Then
+                Dim answer As Action(Of Form) = Decimals
+                Decimals = Nothing
+                answer(open)
             ElseIf open.GetType().Name = "DialogForm" Then
                 open.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
             End If
