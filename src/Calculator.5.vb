@@ -771,6 +771,7 @@ Partial Friend Class Calculator
         mnumem4_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnumem4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnumem4.Click
+        mc4_Click(eventSender, eventArgs)
     End Sub
 	
     Public Sub mnuminus_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuminus.Popup

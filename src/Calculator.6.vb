@@ -193,27 +193,25 @@ Partial Friend Class Calculator
         mnurmem1_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnurmem1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurmem1.Click
-
+        mr1_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnurmem2_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurmem2.Popup
         mnurmem2_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnurmem2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurmem2.Click
-
+        mr2_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnurmem3_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurmem3.Popup
         mnurmem3_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnurmem3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurmem3.Click
-
-
+        mr3_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnurmem4_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurmem4.Popup
         mnurmem4_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnurmem4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurmem4.Click
-
-
+        mr4_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnuryd_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuryd.Popup
         mnuryd_Click(eventSender, eventArgs)
@@ -270,7 +268,7 @@ Partial Friend Class Calculator
         mnux_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnux_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnux.Click
-        Operator_Click(3)
+        Operator_Click(2)
     End Sub
     Public Sub mnuxfact_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuxfact.Popup
 

@@ -71,6 +71,7 @@ Partial Class Form1
     Private customToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private covertAUnitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private functionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private calculatorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private fileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private menuStrip1 As System.Windows.Forms.MenuStrip
     Public lab_resulttxt As System.Windows.Forms.Label
@@ -123,6 +124,7 @@ Partial Class Form1
         Me.exitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.functionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.covertAUnitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.calculatorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.customToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.addToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.exportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -512,7 +514,7 @@ Partial Class Form1
         '
         'functionsToolStripMenuItem
         '
-        Me.functionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.covertAUnitToolStripMenuItem, Me.customToolStripMenuItem, Me.utilitiesToolStripMenuItem})
+        Me.functionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.covertAUnitToolStripMenuItem, Me.customToolStripMenuItem, Me.utilitiesToolStripMenuItem, Me.calculatorToolStripMenuItem})
         Me.functionsToolStripMenuItem.Name = "functionsToolStripMenuItem"
         Me.functionsToolStripMenuItem.Size = New System.Drawing.Size(83, 24)
         Me.functionsToolStripMenuItem.Text = "Functions"
@@ -572,6 +574,13 @@ Partial Class Form1
         Me.restoreToolStripMenuItem.Size = New System.Drawing.Size(191, 24)
         Me.restoreToolStripMenuItem.Text = "&Restore restore"
         AddHandler Me.restoreToolStripMenuItem.Click, AddressOf Me.RestoreToolStripMenuItemClick
+        '
+        'calculatorToolStripMenuItem
+        '
+        Me.calculatorToolStripMenuItem.Name = "calculatorToolStripMenuItem"
+        Me.calculatorToolStripMenuItem.Size = New System.Drawing.Size(165, 24)
+        Me.calculatorToolStripMenuItem.Text = "&Calculator"
+        AddHandler Me.calculatorToolStripMenuItem.Click, AddressOf Me.CalculatorToolStripMenuItemClick
         '
         'convertAUnitToolStripMenuItem
         '

@@ -2069,6 +2069,13 @@ Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Shows the calculator's shared window, the one whose labels calcmod reads.
+    ''' </summary>
+    Public Sub CalculatorToolStripMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Calculator.DefInstance.Show()
+    End Sub
+
+    ''' <summary>
     ''' Shows the reminder when unregistered, then runs the same code as the Functions menu entry.
     ''' </summary>
     Public Sub ConvertAUnitToolStripMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -521,6 +521,14 @@ Err:
     Private Sub TraceError(ByVal Obj As Object, ByVal Position As Short, Optional ByVal Sel As Boolean = False)
     End Sub
 
+    ''' <summary>
+    ''' Colours the character at Position (1-based) of the rich text box Obj with Color, a value made
+    ''' by RGB, in bold when Bold is set.
+    ''' </summary>
     Private Sub SetColor(ByVal Obj As Object, ByVal Position As Short, ByVal Color As Integer, Optional ByVal Bold As Boolean = False)
+        Obj.SelectionStart = Position - 1
+        Obj.SelectionLength = 1
+        Obj.SelectionColor = System.Drawing.ColorTranslator.FromOle(Color)
+        If Bold Then Obj.SelectionFont = New System.Drawing.Font(CType(Obj.Font, System.Drawing.Font), System.Drawing.FontStyle.Bold)
     End Sub
 End Module

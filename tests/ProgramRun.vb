@@ -36,19 +36,23 @@ Public Class ProgramRun
                 definstance = New Form1()
                 Dim window As Form1 = definstance
                 AddHandler window.Shown,
-                    Sub()
-                        Dim answerer As New System.Windows.Forms.Timer()
-                        answerer.Interval = 50
-                        AddHandler answerer.Tick, AddressOf AnswerDialogs
-                        answerer.Start()
-                        Try
-                            steps(window)
-                        Catch ex As Exception
-                            failure = ex
-                        End Try
-                        answerer.Stop()
-                        If closeAfter Then window.Close()
-                    End Sub
+                    Sub() window.BeginInvoke(New MethodInvoker(
+                        Sub()
+                            Dim answerer As New System.Windows.Forms.Timer()
+                            answerer.Interval = 50
+                            AddHandler answerer.Tick, AddressOf AnswerDialogs
+                            answerer.Start()
+                            Try
+                                steps(window)
+                            Catch ex As Exception
+                                failure = ex
+                            End Try
+                            answerer.Stop()
+                            For Each other As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot window).ToList()
+                                other.Close()
+                            Next
+                            If closeAfter Then window.Close()
+                        End Sub))
                 Main()
             End Sub)
         thread.IsBackground = True
