@@ -895,7 +895,7 @@ Public Class Form1
             ' 2 and 3 set "&Calculate" and "&Add\Edit Unit", so any change to that text must be
             ' matched here.
             Case "&CALCULATE"
-                'send to calcresult which docalculation
+                'send to calcresults which docalculation
                 If IsNothing(Me.txtconvert.Text.ToUpper) Or Me.txtconvert.Text.ToUpper = "" Then
                     MsgBox("Please enter a valid unit to convert. No conversion result has been calculated due to invalid entry.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "UnitsPro")
                     Exit Sub
