@@ -12,9 +12,9 @@ Public Class AddEditTests
     Private Shared Function Converted(ByVal window As Form1, ByVal group As String, ByVal unit As String) As String
         ProgramRun.MenuItem(window, "&Convert a unit").PerformClick()
         Dim groups = ProgramRun.Control(Of ComboBox)(window, "cmd_unitsgroupadd")
-        groups.SelectedIndex = groups.FindStringExact(group)
+        ProgramRun.Choose(groups, group)
         Dim units = ProgramRun.Control(Of ComboBox)(window, "cmb_unitslist1")
-        units.SelectedIndex = units.FindStringExact(unit)
+        ProgramRun.Choose(units, unit)
         Return ProgramRun.Control(Of Label)(window, "lab_disuntconv").Text
     End Function
 

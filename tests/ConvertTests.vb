@@ -1,8 +1,4 @@
 Public Class ConvertTests
-    Private Shared Sub SelectItem(ByVal box As ComboBox, ByVal text As String)
-        box.SelectedIndex = box.FindStringExact(text)
-    End Sub
-
     <Fact>
     Public Sub ConvertMultipliesOrDividesByTheUnitFactor()
         ProgramRun.Run(
@@ -12,13 +8,13 @@ Public Class ConvertTests
                 Dim units = ProgramRun.Control(Of ComboBox)(window, "cmb_unitslist1")
                 Dim factor = ProgramRun.Control(Of Label)(window, "lab_disuntconv")
                 Dim result = ProgramRun.Control(Of Label)(window, "lab_resultsln")
-                SelectItem(groups, "MASS")
+                ProgramRun.Choose(groups, "MASS")
                 Assert.Equal("POUND TO KILOGRAM", units.Text)
                 Assert.Equal("0.45359237", factor.Text)
-                SelectItem(groups, "LENGTH")
-                SelectItem(units, "FOOT TO METRE")
+                ProgramRun.Choose(groups, "LENGTH")
+                ProgramRun.Choose(units, "FOOT TO METRE")
                 Assert.Equal("0.3048", factor.Text)
-                SelectItem(units, "INCH TO CENTIMETRE")
+                ProgramRun.Choose(units, "INCH TO CENTIMETRE")
                 Assert.Equal("2.54", factor.Text)
                 ProgramRun.Control(Of TextBox)(window, "txtconvert").Text = "12"
                 ProgramRun.Control(Of Button)(window, "btn_calcresults").PerformClick()

@@ -6,8 +6,8 @@ Public Class DeleteRestoreTests
     Private Shared Sub Pick(ByVal window As Form1, ByVal group As String, ByVal unit As String)
         Dim groups = ProgramRun.Control(Of ComboBox)(window, "cmd_unitsgroupadd")
         Dim units = ProgramRun.Control(Of ComboBox)(window, "cmb_unitslist1")
-        If group IsNot Nothing Then groups.SelectedIndex = groups.FindStringExact(group)
-        If unit IsNot Nothing Then units.SelectedIndex = units.FindStringExact(unit)
+        If group IsNot Nothing Then ProgramRun.Choose(groups, group)
+        If unit IsNot Nothing Then ProgramRun.Choose(units, unit)
     End Sub
 
     <Fact>

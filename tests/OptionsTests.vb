@@ -13,7 +13,7 @@ Public Class OptionsTests
                     End Sub
                 ProgramRun.MenuItem(window, "&Options", "&Set decimal percision").PerformClick()
                 Dim units = ProgramRun.Control(Of ComboBox)(window, "cmb_unitslist1")
-                units.SelectedIndex = units.FindStringExact("FOOT TO METRE")
+                ProgramRun.Choose(units, "FOOT TO METRE")
                 ProgramRun.Control(Of TextBox)(window, "txtconvert").Text = "12"
                 ProgramRun.Control(Of Button)(window, "btn_calcresults").PerformClick()
                 Assert.Equal("3.66", ProgramRun.Control(Of Label)(window, "lab_resultsln").Text)

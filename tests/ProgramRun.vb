@@ -93,6 +93,11 @@ Public Class ProgramRun
         Next
     End Sub
 
+    ''' <summary>Picks the item whose text is exactly text, as a click in the drop-down list does.</summary>
+    Public Shared Sub Choose(ByVal box As ComboBox, ByVal text As String)
+        box.SelectedIndex = box.FindStringExact(text)
+    End Sub
+
     Public Shared Function Control(Of T As Control)(ByVal window As Form, ByVal name As String) As T
         Return CType(window.Controls.Find(name, True).Single(), T)
     End Function
