@@ -418,7 +418,6 @@ Partial Class Form1
         Me.cmd_unitsgroupadd.Location = New System.Drawing.Point(335, 66)
         Me.cmd_unitsgroupadd.Name = "cmd_unitsgroupadd"
         Me.cmd_unitsgroupadd.Size = New System.Drawing.Size(230, 24)
-        Me.cmd_unitsgroupadd.Sorted = True
         Me.cmd_unitsgroupadd.TabIndex = 6
         Me.cmd_unitsgroupadd.Visible = False
         AddHandler Me.cmd_unitsgroupadd.SelectedIndexChanged, AddressOf Me.Cmd_unitsgroupaddSelectedIndexChanged

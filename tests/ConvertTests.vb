@@ -3,9 +3,12 @@ Public Class ConvertTests
     Public Sub ConvertMultipliesOrDividesByTheUnitFactor()
         ProgramRun.Run(
             Sub(window)
+                ProgramRun.MenuItem(window, "&Add/edit a unit").PerformClick()
                 ProgramRun.MenuItem(window, "Functions", "&Covert a unit").PerformClick()
                 Dim groups = ProgramRun.Control(Of ComboBox)(window, "cmd_unitsgroupadd")
                 Dim units = ProgramRun.Control(Of ComboBox)(window, "cmb_unitslist1")
+                Assert.Equal("LENGTH", groups.Text)
+                Assert.Equal("INCH TO CENTIMETRE", units.Text)
                 Dim factor = ProgramRun.Control(Of Label)(window, "lab_disuntconv")
                 Dim result = ProgramRun.Control(Of Label)(window, "lab_resultsln")
                 ProgramRun.Choose(groups, "MASS")
