@@ -233,11 +233,12 @@ Partial Friend Class Calculator
 		If DecimalFlag = True Then
 			
 			spcpos = InStr(Readout.Text, ".")
-			rword = VB.Right(Readout.Text, Len(Readout.Text) - spcpos)
+			' The digits after the point are a fraction of a degree: 12.5 is 12'30'0.
+			rword = Val("0." & VB.Right(Readout.Text, Len(Readout.Text) - spcpos))
 			lword = VB.Left(Readout.Text, spcpos - 1)
-			sword = VB.Right(Readout.Text, Len(Readout.Text) - spcpos)
+			sword = rword * 3600
 			
-			Readout.Text = lword & "'" & rword * 60 & "'" & sword * 3600
+			Readout.Text = lword & "'" & Int(rword * 60) & "'" & (sword - Int(rword * 60) * 60)
 		Else
 			' A value without a decimal point gets "'00" appended.
 			Readout.Text = Readout.Text & "'00"
@@ -443,7 +444,7 @@ Partial Friend Class Calculator
 	
 	Private Sub itan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles itan.Click
 		
-		
+		On Error GoTo L0
 		ok = ((-1 * CDbl(Readout.Text) * CDbl(Readout.Text)) + 1)
 		
 		If ok < -1 Then
@@ -453,20 +454,15 @@ Partial Friend Class Calculator
 		Else
 			
 			If lrad.Visible = True Then
-				' Atan(-x / Sqrt(1 - x^2)) + 1.5708 is arccos x, with 1.5708 standing for pi/2 to
-				' four places. The next line is arcsin x by the same identity. At |x| = 1 the
-				' square root is 0, and above 1 Pow of a negative number returns NaN.
-				ic = System.Math.Atan(-1 * CDbl(Readout.Text) / System.Math.Pow(-1 * CDbl(Readout.Text) * CDbl(Readout.Text) + 1, 0.5)) + 1.5708
-				iss = System.Math.Atan(CDbl(Readout.Text) / System.Math.Pow(-1 * CDbl(Readout.Text) * CDbl(Readout.Text) + 1, 0.5))
-				' Worked example: x = 0.5 gives ic of about 1.0472 and iss of about 0.5236, so the
-				' display shows about 2.
-				Readout.Text = CStr(ic / iss)
+				' Worked example: x = 1 gives about 0.7854, which is pi/4.
+				Readout.Text = CStr(System.Math.Atan(CDbl(Readout.Text)))
 			Else
-				y = 1 / ((System.Math.Atan(-1 * CDbl(Readout.Text) / System.Math.Pow(-1 * CDbl(Readout.Text) * CDbl(Readout.Text) + 1, 0.5)) + 1.5708) / System.Math.Atan(CDbl(Readout.Text) / System.Math.Pow(-1 * CDbl(Readout.Text) * CDbl(Readout.Text) + 1, 0.5)))
-                Readout.Text = CStr((y * 180 / 3.415927))
+				y = System.Math.Atan(CDbl(Readout.Text))
+                Readout.Text = CStr((y * 180 / 3.1415927))
 			End If
 		End If
-		
+		L0: 
+		cal_error()
 	End Sub
 	
 	Private Sub kn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles kn.Click
@@ -599,7 +595,7 @@ Partial Friend Class Calculator
         mnudeg_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnudeg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnudeg.Click
-        mo_Click(mo, New System.EventArgs())
+        If Not ldeg.Visible Then mo_Click(mo, New System.EventArgs())
     End Sub
 
     Public Sub mnudeuterium_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnudeuterium.Popup

@@ -177,11 +177,11 @@ Partial Friend Class Calculator
         mnurad_Click(eventSender, eventArgs)
     End Sub
     ''' <summary>
-    ''' The radians menu item toggles the mode rather than forcing radians, because it calls the
-    ''' same handler as the mode button.
+    ''' The radians menu item switches through the mode button's handler only from degrees, so
+    ''' choosing it in radian mode keeps radians.
     ''' </summary>
     Public Sub mnurad_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurad.Click
-        mo_Click(mo, New System.EventArgs())
+        If ldeg.Visible Then mo_Click(mo, New System.EventArgs())
     End Sub
     Public Sub mnurat_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnurat.Popup
         mnurat_Click(eventSender, eventArgs)
@@ -323,7 +323,7 @@ Partial Friend Class Calculator
     End Sub
     Private Sub mve_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mve.Click
         nlabel.Text = "Neutron mass (kg)"
-        AddExp("1.672623 * 10 ^ -27")
+        AddExp("1.674929 * 10 ^ -27")
     End Sub
     ''' <summary>
     ''' Str puts a leading space before non-negative numbers, and Right keeps only the last
@@ -421,7 +421,7 @@ PROC_ERR:
     End Sub
     Private Sub rybergcon_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles rybergcon.Click
         nlabel.Text = "Rydberg constant (m^-1)"
-        AddExp("1.0973731534 * 10 ^ -1")
+        AddExp("1.0973731534 * 10 ^ 7")
     End Sub
     Private Sub sinin_Click()
         On Error GoTo PROC_ERR
@@ -503,8 +503,8 @@ PROC_ERR:
         exp_temp = Replace(exp_temp, " ", "") ' get rid of any spaces
         richtxt_readout.Text = exp_temp
         Dim r As String, new_r As String, r_char As String, i As Byte
-        ' The readout is reset to "0" before evaluating. When EvaluateExp returns False, nothing
-        ' later in this method overwrites it.
+        ' The readout is reset to "0" before evaluating. When EvaluateExp returns False, the Else
+        ' below puts the expression back so that it can be corrected.
         richtxt_readout.Text = "0"
         richtxt_readout.SelectionLength = 0
         richtxt_readout.SelectionLength = Len(exp_temp) ' add colouring so user sees highlight
@@ -531,13 +531,15 @@ PROC_ERR:
             ' don't add same thing to expression
             If exp_temp <> Expressions(nExp) Then
                 nExp = nExp + 1
-                ' The history grows by one slot per stored result. Preserve keeps the earlier
+                ' The history grows by one slot per new expression. Preserve keeps the earlier
                 ' entries, and the newest entry always sits at nExp.
                 ReDim Preserve Expressions(nExp)
-                Expressions(nExp) = richtxt_readout.Text
+                Expressions(nExp) = exp_temp
                 ' nTemp is moved to the newest entry together with nExp.
                 nTemp = nExp
             End If
+        Else
+            richtxt_readout.Text = exp_temp
         End If
         richtxt_readout.Focus()
 

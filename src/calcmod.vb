@@ -160,6 +160,25 @@ NextParenthesis:
                     SetColor(ObjSrc, OffSet + i, RGB(255, 0, 0), True)
                     Exit Function
                 Case "*", "/", "+", "-", "^", "S", "s", "T", "C"
+                    ' A function letter that stands as the operand of ^ or of another function,
+                    ' signs aside, is worked out first with its own operand, the next number or
+                    ' bracket, and is then taken as a bracket's value: 2^S30 raises 2 to sin 30,
+                    ' and SC30 is the sine of cos 30.
+                    If InStr("SCT", Ch) > 0 And Token = "" And ParenthesisFirst = False And j > 0 AndAlso InStr("^SCT", SubOp(j)) > 0 Then
+                        Dim Depth As Short = 0
+                        For PosEnd = i + 1 To Len1
+                            Dim NextCh As String = Mid(Ex, PosEnd, 1)
+                            If NextCh = "(" Then Depth += 1
+                            If Depth = 0 And InStr("0123456789.SCT", NextCh) = 0 Then Exit For
+                            If NextCh = ")" Then Depth -= 1 : If Depth = 0 Then PosEnd += 1 : Exit For
+                        Next
+                        If EvaluateExp(Mid(Ex, i, PosEnd - i), ParenResult, i - 1 + OffSet, ObjSrc, ObjDes) = False Then Exit Function
+                        ' The letter and the operand's last character are coloured as a bracket pair.
+                        PExp = Mid(Ex, i + 1, PosEnd - i - 2)
+                        ParenthesisFirst = True
+                        i = PosEnd - 1
+                        GoTo Jump10
+                    End If
                     ' With no pending number, + and - are signs: each - flips Negative, so --5
                     ' gives 5. S, C and T are prefix functions and need no number before them;
                     ' any other operator does.
@@ -190,11 +209,12 @@ Jump1:
                     j = j + 1
                     Array.Resize(SubResult, j + 1)
                     Array.Resize(SubOp, j + 1)
-                    ' A minus sign before a base applies after the power, so the pending sign
-                    ' becomes an extra factor of -1: -2^2 is stored as -1 * 2 ^ 2 and gives
-                    ' -4. If the previous operator was / or ^, the inserted factor reuses it,
-                    ' so 8/-2^2 becomes 8 / -1 / 2^2 and gives -2.
-                    If Negative = True And Ch = "^" Then
+                    ' A minus sign before a base applies after the power, and one before a
+                    ' function letter after the function, so the pending sign becomes an extra
+                    ' factor of -1: -2^2 is stored as -1 * 2 ^ 2 and gives -4, and -S30 as
+                    ' -1 * S30. If the previous operator was / or ^, the inserted factor reuses
+                    ' it, so 8/-2^2 becomes 8 / -1 / 2^2 and gives -2.
+                    If Negative = True And (Ch = "^" Or Ch = "S" Or Ch = "C" Or Ch = "T") Then
                         SubResult(j) = "-1"
                         SubOp(j) = "*"
                         Negative = False

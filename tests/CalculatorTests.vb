@@ -72,6 +72,29 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub TheModeMenuItemsChooseTheirModeWhateverTheModeWas()
+        WithCalculator(
+            Sub(calc)
+                calc.mnurad.PerformClick()
+                calc.mnurad.PerformClick()
+                Assert.True(calc.lrad.Visible And calc.mnurad.Checked)
+                calc.mnudeg.PerformClick()
+                calc.mnudeg.PerformClick()
+                Assert.True(calc.ldeg.Visible And calc.mnudeg.Checked)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFunctionKeepsTheSignBeforeItAndServesAsAnExponentOrArgument()
+        WithCalculator(
+            Sub(calc)
+                Assert.Equal(CStr(-Math.Sin(30 * pi / 180)), Solve(calc, "-Sin(30)"))
+                Assert.Equal(CStr(3 * 2 ^ Math.Sin(30 * pi / 180)), Solve(calc, "3*2^Sin(30)"))
+                Assert.Equal(CStr(Math.Sin(1 * pi / 180)), Solve(calc, "SinCos(0)"))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConstantsInsertTheirValueAndNameIt()
         WithCalculator(
             Sub(calc)
@@ -85,6 +108,12 @@ Public Class CalculatorTests
                 calc.Cancel.PerformClick()
                 calc.ccpi.PerformClick()
                 Assert.Equal("3.14159265359", calc.richtxt_readout.Text)
+                calc.Cancel.PerformClick()
+                calc.mnuneu.PerformClick()
+                Assert.Equal("1.674929 * 10 ^ -27", calc.richtxt_readout.Text)
+                calc.Cancel.PerformClick()
+                calc.rybergcon.PerformClick()
+                Assert.Equal("1.0973731534 * 10 ^ 7", calc.richtxt_readout.Text)
             End Sub)
     End Sub
 
@@ -181,11 +210,11 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
-    Public Sub SyntaxErrorsGiveTheirMessageAndNoResult()
+    Public Sub SyntaxErrorsGiveTheirMessageAndKeepTheExpression()
         WithCalculator(
             Sub(calc)
                 For Each wrong As String In {"2+", ")", "1..2", "(2", "*2", "2a", "", "-"}
-                    Assert.Equal("0", Solve(calc, wrong))
+                    Assert.Equal(wrong, Solve(calc, wrong))
                 Next
             End Sub)
         Assert.Equal({"A number must exist after the operation( + ).", "Missing parenthesis '(' .",
