@@ -186,7 +186,7 @@ Public Class Form1
 
 
             strgroupname = Me.cmb_unitsgroup.Text.ToUpper
-            sql = "SELECT intgroup FROM tbl_unitgroups where fld_groupname = ? and intgroup <> '" & CStr(-1) & "'"
+            sql = "SELECT intgroup FROM tbl_unitgroups where fld_groupname = ? and intgroup <> " & CStr(-1)
             command = CreateCommand(sql)
             command.Parameters.AddWithValue("?", strgroupname)
             reader = command.ExecuteReader()
@@ -201,7 +201,7 @@ Public Class Form1
 
             'cmb_unitslist1 populates
             sql = "SELECT * FROM tbl_unitnames where intgroup = " & CStr(intnumgroup)
-            da = Createdataconn(sql)
+            da1 = Createdataconn(sql)
 
             ds1 = New DataSet()
             da1.Fill(ds1, "tbl_unitnames")
@@ -876,7 +876,7 @@ Public Class Form1
 
     Public Sub menuselections(ByVal mselect As String)
         'makes calls to getvalueconvert and calcreults procedures depending on the input value presented by the btnresults button control. 
-        Dim formconvert As New Form1()
+        Dim formconvert As Form1 = Me
         With formconvert
             Select Case mselect
                 Case "CONVERT"
@@ -1706,8 +1706,8 @@ Public Class Form1
                 Case Else
 
             End Select
-            ' Closed here rather than left to Finally because cmdpopulate and maintain_display
-            ' each open conn themselves.
+            ' Closed here, before the refresh, because cmdpopulate and maintain_display each open
+            ' conn themselves; Finally closes it after an error.
             conn.Close()
             cmdpopulate("addunit") 'completes a whole reinitialise the combo lists to set the notequal to 0 items into the combo control
             Me.maintain_display("CMBUNITGROUP", unitgrouptxt, unitconverttxt, intgroupnum)
@@ -1719,6 +1719,7 @@ Public Class Form1
         Catch ex As Exception
             MsgBox("An error has ocured while updaing the database. Contact support@vendor.example visit www.vendor.example/support.htm  Error details : " & ex.Message, MsgBoxStyle.Critical, "UnitsPro")
         Finally
+            conn.Close()
         End Try
 
     End Sub
@@ -1779,6 +1780,7 @@ Public Class Form1
         Catch ex As Exception
             MsgBox("An error has ocured while updaing the database. Contact support@vendor.example visit www.vendor.example/support.htm  Error details : " & ex.Message, MsgBoxStyle.Critical, "UnitsPro")
         Finally
+            conn.Close()
         End Try
 
     End Sub
@@ -1923,6 +1925,7 @@ Public Class Form1
         Catch ex As Exception
             MsgBox("An error has ocured while updaing the database. Contact support@vendor.example visit www.vendor.example/support.htm  Error details : " & ex.Message, MsgBoxStyle.Critical, "UnitsPro")
         Finally
+            conn.Close()
         End Try
 
     End Sub

@@ -153,14 +153,14 @@ Module Module1
 	Public Function CreateCommand1(ByVal query As String) As IDbCommand
 		Return New OleDbCommand(query, objconn)
 	End Function
-	Public Function Createdataconn1(ByVal query As String) As IDbCommand
+	Public Function Createdataconn1(ByVal query As String) As OleDbDataAdapter
 		Return New OleDbDataAdapter(query, objconn)
 	End Function
 	''' <summary>
 	''' Only "CONVERT" does anything. The match ignores case because of ToUpper.
 	''' </summary>
 	Public Sub cmdpopulate1(ByVal strcmdwhich As String)
-		Dim formInstance1 As New form1
+		Dim formInstance1 As Form1 = definstance
 		Dim selitems As String = strcmdwhich.ToUpper
 		Dim sqlcmd As String
 		Dim myConnection1 As OleDbConnection
@@ -185,7 +185,7 @@ Module Module1
 					.cmd_unitsgroupadd.DataSource = mydataview1
 					.cmd_unitsgroupadd.DisplayMember = "fld_groupname"
 					curunit = .cmb_unitsgroup.Text.ToUpper
-					sqlcmd = "SELECT intgroup FROM tbl_unitgroups where fld_groupname = ? and intgroup <> '" + CStr(- 1) + "'"
+					sqlcmd = "SELECT intgroup FROM tbl_unitgroups where fld_groupname = ? and intgroup <> " + CStr(- 1)
 					valuecmd = New OleDbCommand(sqlcmd, myConnection1)
 					' OLE DB binds parameters by position, so they must be added in placeholder
 					' order.
