@@ -30,13 +30,11 @@ Partial Class Calculator
     Private cal_num() As System.Array
     Private cal_times() As Short
     Private cal_add() As Short
-    Private iss As Double
     Private ok As Double
     Private op3 As Double
     Private op1 As Double
     Private op2 As Double
     Private z As Double
-    Private ic As Double
     Private si As Double
     Private DecimalFlag As Short
     Private numops As Short
