@@ -69,7 +69,7 @@ Partial Friend Class Calculator
 	Public WithEvents mnurad As System.Windows.Forms.MenuItem
 	Public WithEvents mnumode As System.Windows.Forms.MenuItem
 	Public WithEvents mnuexp As System.Windows.Forms.MenuItem
-	Public WithEvents munhype As System.Windows.Forms.MenuItem
+	Public WithEvents mnuhype As System.Windows.Forms.MenuItem
 	Public WithEvents mnucopy As System.Windows.Forms.MenuItem
 	Public WithEvents mnupaste As System.Windows.Forms.MenuItem
 	Public WithEvents mnuhype1 As System.Windows.Forms.MenuItem

@@ -683,10 +683,10 @@ Partial Friend Class Calculator
         facon_Click(facon, New System.EventArgs())
     End Sub
 
-    Public Sub mnufive_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnufive.Popup
-        mnufive_Click(eventSender, eventArgs)
+    Public Sub mnunumfive_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnunumfive.Popup
+        mnunumfive_Click(eventSender, eventArgs)
     End Sub
-    Public Sub mnufive_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnufive.Click
+    Public Sub mnunumfive_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnunumfive.Click
         Number_Click(5)
     End Sub
     Public Sub mnufix_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnufix.Popup

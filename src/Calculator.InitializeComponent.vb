@@ -92,7 +92,7 @@ Partial Friend Class Calculator
 		Me.mnuhyp = New System.Windows.Forms.MenuItem
 		Me.mnurad = New System.Windows.Forms.MenuItem
 		Me.mnuexp = New System.Windows.Forms.MenuItem
-		Me.munhype = New System.Windows.Forms.MenuItem
+		Me.mnuhype = New System.Windows.Forms.MenuItem
 		Me.mnucopy = New System.Windows.Forms.MenuItem
 		Me.mnupaste = New System.Windows.Forms.MenuItem
 		Me.mnuhype1 = New System.Windows.Forms.MenuItem
@@ -120,7 +120,7 @@ Partial Friend Class Calculator
 		Me.mnunumtwo = New System.Windows.Forms.MenuItem
 		Me.mnunumthree = New System.Windows.Forms.MenuItem
 		Me.mnunumfour = New System.Windows.Forms.MenuItem
-		Me.mnufive = New System.Windows.Forms.MenuItem
+		Me.mnunumfive = New System.Windows.Forms.MenuItem
 		Me.mnunumsix = New System.Windows.Forms.MenuItem
 		Me.mnunumseven = New System.Windows.Forms.MenuItem
 		Me.mnunumeight = New System.Windows.Forms.MenuItem
@@ -1249,7 +1249,7 @@ Partial Friend Class Calculator
 		'mnumain
 		'
 		Me.mnumain.Index = 0
-		Me.mnumain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnumode, Me.mnuexp, Me.munhype, Me.mnucopy, Me.mnupaste, Me.mnuhype1, Me.mnuexit})
+		Me.mnumain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnumode, Me.mnuexp, Me.mnuhype, Me.mnucopy, Me.mnupaste, Me.mnuhype1, Me.mnuexit})
 		Me.mnumain.Text = "m&Ain"
 		'
 		'mnumode
@@ -1280,10 +1280,10 @@ Partial Friend Class Calculator
 		Me.mnuexp.Text = "&Exp"
 		Me.mnuexp.Visible = False
 		'
-		'munhype
+		'mnuhype
 		'
-		Me.munhype.Index = 2
-		Me.munhype.Text = "-"
+		Me.mnuhype.Index = 2
+		Me.mnuhype.Text = "-"
 		'
 		'mnucopy
 		'
@@ -1411,7 +1411,7 @@ Partial Friend Class Calculator
 		'mnunumbers
 		'
 		Me.mnunumbers.Index = 1
-		Me.mnunumbers.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnunumzero, Me.mnunumone, Me.mnunumtwo, Me.mnunumthree, Me.mnunumfour, Me.mnufive, Me.mnunumsix, Me.mnunumseven, Me.mnunumeight, Me.mnunumnine})
+		Me.mnunumbers.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnunumzero, Me.mnunumone, Me.mnunumtwo, Me.mnunumthree, Me.mnunumfour, Me.mnunumfive, Me.mnunumsix, Me.mnunumseven, Me.mnunumeight, Me.mnunumnine})
 		Me.mnunumbers.Text = "&Numbers"
 		'
 		'mnunumzero
@@ -1439,10 +1439,10 @@ Partial Friend Class Calculator
 		Me.mnunumfour.Index = 4
 		Me.mnunumfour.Text = "&4"
 		'
-		'mnufive
+		'mnunumfive
 		'
-		Me.mnufive.Index = 5
-		Me.mnufive.Text = "&5"
+		Me.mnunumfive.Index = 5
+		Me.mnunumfive.Text = "&5"
 		'
 		'mnunumsix
 		'

@@ -31,11 +31,7 @@ Partial Friend Class Calculator
 	Public WithEvents mnunumtwo As System.Windows.Forms.MenuItem
 	Public WithEvents mnunumthree As System.Windows.Forms.MenuItem
 	Public WithEvents mnunumfour As System.Windows.Forms.MenuItem
-	''' <summary>
-	''' This field lacks the "num" that its sibling digit items carry, so Handles clauses must use
-	''' this exact spelling.
-	''' </summary>
-	Public WithEvents mnufive As System.Windows.Forms.MenuItem
+	Public WithEvents mnunumfive As System.Windows.Forms.MenuItem
 	Public WithEvents mnunumsix As System.Windows.Forms.MenuItem
 	Public WithEvents mnunumseven As System.Windows.Forms.MenuItem
 	Public WithEvents mnunumeight As System.Windows.Forms.MenuItem
