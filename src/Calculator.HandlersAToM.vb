@@ -276,10 +276,8 @@ Partial Friend Class Calculator
 	    
 	Private Sub facon_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles facon.Enter
 
-        Dim ff As Double = 96485.309
-
         ' Str puts a leading space before a non-negative number, so this appends " 96485.309".
-        Text1.Text = Text1.Text & Str(ff)
+        Text1.Text = Text1.Text & Str(96485.309)
 
 	End Sub
 	

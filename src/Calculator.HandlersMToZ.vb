@@ -356,9 +356,7 @@ PROC_ERR:
     ''' other code does nothing. Buttons and menu items must pass these same codes.
     ''' </summary>
     Private Sub Operator_Click(ByVal op_option As Object)
-        Dim SW_temp As Object
-        SW_temp = op_option
-        Select Case SW_temp
+        Select Case op_option
             Case 0
                 AddExp("/")
             Case 1

@@ -876,8 +876,7 @@ Public Class Form1
 
     Public Sub menuselections(ByVal mselect As String)
         'makes calls to getvalueconvert and calcreults procedures depending on the input value presented by the btnresults button control. 
-        Dim formconvert As Form1 = Me
-        With formconvert
+        With Me
             Select Case mselect
                 Case "CONVERT"
                     .lab_resultsln.Text = Str(calcresults(Val(.txtconvert.Text), Val(.lab_disuntconv.Text)))
@@ -1392,7 +1391,7 @@ Public Class Form1
                 ' The registry gets the lowercased path while the label shows the original case.
                 ' If the write fails, the label keeps the old path.
                 regkey.SetValue("backuppath", fbd.SelectedPath.ToLower)
-                labbackuppath.Text = CStr(fbd.SelectedPath)
+                labbackuppath.Text = fbd.SelectedPath
             Catch ex As Exception
                 MsgBox("Cannot continue, error in registry, contact support@vendor.example, webpage : www.vendor.example/support.htm : error details : " & ex.Message, MsgBoxStyle.Critical, "Backup\Restore Error")
             End Try

@@ -160,7 +160,6 @@ Module Module1
 	''' Only "CONVERT" does anything. The match ignores case because of ToUpper.
 	''' </summary>
 	Public Sub cmdpopulate1(ByVal strcmdwhich As String)
-		Dim formInstance1 As Form1 = definstance
 		Dim selitems As String = strcmdwhich.ToUpper
 		Dim sqlcmd As String
 		Dim myConnection1 As OleDbConnection
@@ -172,7 +171,7 @@ Module Module1
 		Dim valueunit, curunit As String
 		Dim valuecmd, valuecmd1 As OleDbCommand
 		Dim valueDataReader, valueDataReader1 As OleDbDataReader
-		With formInstance1
+		With definstance
 			Select Case selitems
 				Case "CONVERT"
 					sqlCmd = "SELECT * FROM tbl_unitgroups where intgroup <> -1"
