@@ -1263,10 +1263,10 @@ Public Class Form1
     Public Sub BtnimportexportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'handles whether the backup\restore push button is defined as an import\export button and calls the savedata functon 
 
-        Dim intselect As String = btnimportexport.Text.ToUpper
+        Dim strselect As String = btnimportexport.Text.ToUpper
         ' The designer text "&Backup database" matches neither case, so the button does nothing
         ' until invisiable_control 6 or 8 sets "&Backup system" or "&Restore system".
-        Select Case intselect
+        Select Case strselect
             Case "&BACKUP SYSTEM"
                 savedata(btnimportexport.Text.ToUpper)
             Case "&RESTORE SYSTEM"
@@ -1278,11 +1278,11 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' strfilename holds the uppercased button text, not a file name. Backup copies
+    ''' strbuttontext is the uppercased button text. Backup copies
     ''' installpath\database\dbunits.mdb to the chosen folder as dbunits.mdb; restore copies that
     ''' file back over the live one.
     ''' </summary>
-    Public Sub savedata(ByVal strfilename As String)
+    Public Sub savedata(ByVal strbuttontext As String)
 
         'do a check to see if the filelocation is null and or set the directory to the install directory if no path exists for backup - ie file locaiton required
         'set file path for dbunits_backup
@@ -1295,7 +1295,7 @@ Public Class Form1
         fileLocCopy = labbackuppath.Text & "\" & "dbunits.mdb"
 
 
-        Select Case strfilename
+        Select Case strbuttontext
             Case "&BACKUP SYSTEM"
                 conn.Open()
 

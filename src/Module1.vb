@@ -16,12 +16,12 @@ Module Module1
     ''' connection CreateCommand1 uses.
     ''' </summary>
     Public conn As OleDbConnection = objconn
-    Public objconn1 As New OleDbDataAdapter
+    Public objadapter As New OleDbDataAdapter
 	''' <summary>
-	''' da and da1 both point to the one adapter in objconn1.
+	''' da and da1 both point to the one adapter in objadapter.
 	''' </summary>
-	Public da As OleDbDataAdapter = objconn1
-	Public da1 As OleDbDataAdapter = objconn1
+	Public da As OleDbDataAdapter = objadapter
+	Public da1 As OleDbDataAdapter = objadapter
 	Public command As OleDbCommand
 	Public reader As OleDbDataReader
 	Public numrow As Integer
